@@ -157,7 +157,7 @@ Public Class Form1
             SerialPort1.Write(BTOS, 3, 1)
             SerialPort1.Write(BTOS, 4, 1)
             ' Whatever is already buffered is checked now. The rest is collected by Timer1_Tick.
-            ReceivedText(SerialPort1.ReadExisting)
+            ReceivedText(If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, ""))
         ElseIf send_try = 2 Then
             cmbBaud.Text = "19200"
             baud_rate = 40
@@ -171,7 +171,7 @@ Public Class Form1
             SerialPort1.Write(BTOS, 2, 1)
             SerialPort1.Write(BTOS, 3, 1)
             SerialPort1.Write(BTOS, 4, 1)
-            ReceivedText(SerialPort1.ReadExisting)
+            ReceivedText(If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, ""))
         ElseIf send_try = 3 Then
             cmbBaud.Text = "38400"
             baud_rate = 50
@@ -185,7 +185,7 @@ Public Class Form1
             SerialPort1.Write(BTOS, 2, 1)
             SerialPort1.Write(BTOS, 3, 1)
             SerialPort1.Write(BTOS, 4, 1)
-            ReceivedText(SerialPort1.ReadExisting)
+            ReceivedText(If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, ""))
         ElseIf send_try = 4 Then
             cmbBaud.Text = "57600"
             baud_rate = 60
@@ -199,7 +199,7 @@ Public Class Form1
             SerialPort1.Write(BTOS, 2, 1)
             SerialPort1.Write(BTOS, 3, 1)
             SerialPort1.Write(BTOS, 4, 1)
-            ReceivedText(SerialPort1.ReadExisting)
+            ReceivedText(If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, ""))
         ElseIf send_try = 5 Then
             cmbBaud.Text = "115200"
             baud_rate = 70
@@ -213,7 +213,7 @@ Public Class Form1
             SerialPort1.Write(BTOS, 2, 1)
             SerialPort1.Write(BTOS, 3, 1)
             SerialPort1.Write(BTOS, 4, 1)
-            ReceivedText(SerialPort1.ReadExisting)
+            ReceivedText(If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, ""))
         ElseIf send_try = 6 Then
             ' All five rates failed, so send_try goes back to 1 and the next click probes from
             ' 9600 again.
@@ -1105,7 +1105,7 @@ Public Class Form1
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         time_left = 10
-        ReceivedText(SerialPort1.ReadExisting)
+        ReceivedText(If(SerialPort1.BytesToRead > 0, SerialPort1.ReadExisting, ""))
     End Sub
 
     ''' <summary>
