@@ -1319,7 +1319,7 @@ Public Class Form1
                 End If
                 FULL.Text = EMPTY.Text - 400
             End If
-        ElseIf model.Text = "UCL-95" Or model.Text = "URF-95" And result > 1000 Then
+        ElseIf model.Text = "UCL-95" Or model.Text = "URF-95" Then
             If result > 1000 Then
                 MessageBox.Show("        The Empty should be less than 1000 cm!")
                 EMPTY.Text = 1000
@@ -1328,7 +1328,7 @@ Public Class Form1
                 EMPTY.Text = 1000
             End If
             FULL.Text = EMPTY.Text - 50
-        ElseIf model.Text = "URF-97" And result > 1200 Then
+        ElseIf model.Text = "URF-97" Then
             If result > 1200 Then
                 MessageBox.Show("        The Empty should be less than 1200 cm!")
                 EMPTY.Text = 1200

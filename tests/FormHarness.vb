@@ -76,6 +76,19 @@ Public MustInherit Class FormHarness
         Return form.Controls.Find(name, True).Single()
     End Function
 
+    ''' <summary>
+    ''' Types the text into a field and leaves it, which validates it.
+    ''' </summary>
+    Protected Sub Enter(ByVal name As String, ByVal text As String)
+        Ctl(name).Focus()
+        Ctl(name).Text = text
+        Ctl("Read").Focus()
+    End Sub
+
+    Protected Function Texts(ByVal ParamArray names As String()) As String()
+        Return names.Select(Function(c) Ctl(c).Text).ToArray()
+    End Function
+
     Protected Sub Click(ByVal button As String)
         CType(Ctl(button), Button).PerformClick()
     End Sub

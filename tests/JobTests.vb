@@ -49,7 +49,7 @@ Public Class JobTests
     Public Sub ReadShowsTheSensorSetupInItsModelLayout()
         ConnectAndRead("106")
         Assert.That(Ctl("model").Text, [Is].EqualTo("URF-90"))
-        Assert.That({"cmbBaud", "SLAVE_ADDR", "OGR", "OMB", "RES", "EMPTY", "FULL", "HI_DO", "LO_DO"}.Select(Function(c) Ctl(c).Text),
+        Assert.That(Texts("cmbBaud", "SLAVE_ADDR", "OGR", "OMB", "RES", "EMPTY", "FULL", "HI_DO", "LO_DO"),
                     [Is].EqualTo({"9600", "1", "Low", "Narrow", "cm", "600", "560", "500", "100"}))
         Assert.That(Ctl("HI_DO").Visible And Ctl("RES").Enabled And Ctl("Get_Distance").Enabled, [Is].True)
         Assert.That(Ctl("Run").Visible Or Ctl("Analog").Visible, [Is].False)
@@ -71,16 +71,27 @@ Public Class JobTests
         Assert.That(Ctl("FULL").Text, [Is].EqualTo("460"))
     End Sub
 
-    <Test>
-    Public Sub GetLevelShowsTheLevelAndDrawsTheGauge()
-        ConnectAndRead("81 280 25")
+    ''' <summary>
+    ''' Distance, level, percentage, 4-20 mA and temperature after Get Level.
+    ''' </summary>
+    Private Function GetLevel(ByVal sensorArgs As String) As String()
+        ConnectAndRead(sensorArgs)
         Click("Get_Distance")
         WaitFor(Function() Ctl("rtbReceived").Text <> "")
-        Assert.That({"rtbReceived", "Tank_level", "darsadm", "Analog", "Santigrad"}.Select(Function(c) Ctl(c).Text),
-                    [Is].EqualTo({"280", "320", "57%", "13.14", "25"}))
+        Return Texts("rtbReceived", "Tank_level", "darsadm", "Analog", "Santigrad")
+    End Function
+
+    <Test>
+    Public Sub GetLevelShowsTheLevelAndDrawsTheGauge()
+        Assert.That(GetLevel("81 280 25"), [Is].EqualTo({"280", "320", "57%", "13.14", "25"}))
         ' The cover over the blue fill: Full is 197.87 of the bar's 212 pixels, the level 113.07 of those.
         Dim cover = CType(Ctl("ShapeContainer1"), ShapeContainer).Shapes.Single(Function(s) s.Name = "RectangleShape2")
         Assert.That(CType(cover, RectangleShape).Size.Height, [Is].EqualTo(85))
+    End Sub
+
+    <Test>
+    Public Sub GetLevelCapsTheLevelAtFull()
+        Assert.That(GetLevel("54 20 -5"), [Is].EqualTo({"20", "560", "100%", "20", "-5"}))
     End Sub
 
     <Test>
