@@ -8,6 +8,7 @@ Imports System.Threading
 ''' </summary>
 Public MustInherit Class FormHarness
     Protected Const Port As String = "/dev/ttyUSB9"
+    Protected Shared ReadOnly ProbeFrame As Byte() = {&HFE, &HFA, &HFC, &HC}
     Protected form As Serial_Port_Interface.Form1
     Protected ReadOnly messages As New List(Of String)
     Private line As Process
@@ -54,7 +55,7 @@ Public MustInherit Class FormHarness
         If sensorArgs Is Nothing Then Return
         Using probe As New SerialPort(Port)
             probe.Open()
-            probe.Write(New Byte() {&HFE, &HFA, &HFC, &HC}, 0, 4)
+            probe.Write(ProbeFrame, 0, 4)
             WaitFor(Function() probe.BytesToRead >= 6, 20)
             probe.ReadExisting()
         End Using
@@ -94,12 +95,19 @@ Public MustInherit Class FormHarness
     End Sub
 
     ''' <summary>
-    ''' Connect and Read as a user does, against the sensor stand-in started with these arguments.
+    ''' Picks the port and presses Connect, with the far end of the line as StartLine makes it.
     ''' </summary>
-    Protected Sub ConnectAndRead(ByVal sensorArgs As String)
+    Protected Sub Connect(ByVal sensorArgs As String)
         StartLine(sensorArgs)
         Ctl("cmbPort").Text = Port
         Click("btnConnect")
+    End Sub
+
+    ''' <summary>
+    ''' Connect and Read as a user does, against the sensor stand-in started with these arguments.
+    ''' </summary>
+    Protected Sub ConnectAndRead(ByVal sensorArgs As String)
+        Connect(sensorArgs)
         WaitFor(Function() Ctl("Read").Enabled)
         Click("Read")
         WaitFor(Function() Ctl("Write").Enabled)

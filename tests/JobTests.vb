@@ -24,9 +24,7 @@ Public Class JobTests
 
     <Test>
     Public Sub ConnectFindsTheSensor()
-        StartLine("")
-        Ctl("cmbPort").Text = Port
-        Click("btnConnect")
+        Connect("")
         WaitFor(Function() Ctl("Read").Enabled)
         Assert.That(Ctl("cmbPort").Enabled, [Is].False)
         Assert.That(messages, [Is].Empty)
@@ -34,9 +32,7 @@ Public Class JobTests
 
     <Test>
     Public Sub ConnectFailsAtAllRatesWhenNothingAnswers()
-        StartLine(Nothing)
-        Ctl("cmbPort").Text = Port
-        Click("btnConnect")
+        Connect(Nothing)
         WaitFor(Function() messages.Count > 0)
         Assert.That(messages.Single(), Does.StartWith("Connection failed"))
         Assert.That(Ctl("cmbBaud").Text, [Is].EqualTo("115200"))
@@ -102,7 +98,7 @@ Public Class JobTests
         Assert.That(messages.Single(), Does.Contain("RUN mode"))
         Using probe As New SerialPort(Port)
             probe.Open()
-            probe.Write(New Byte() {&HFE, &HFA, &HFC, &HC}, 0, 4)
+            probe.Write(ProbeFrame, 0, 4)
             Threading.Thread.Sleep(500)
             Assert.That(probe.BytesToRead, [Is].EqualTo(0))
         End Using
