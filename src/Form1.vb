@@ -130,12 +130,21 @@ Public Class Form1
             port_open = 100
             SerialPort1.ReadTimeout = 500
             SerialPort1.WriteTimeout = 500
-            SerialPort1.PortName = cmbPort.Text
-            SerialPort1.Close()
-            SerialPort1.Parity = Parity.None
-            SerialPort1.DataBits = 8
-            SerialPort1.StopBits = StopBits.One
-            SerialPort1.Open()
+            Try
+                SerialPort1.PortName = cmbPort.Text
+                SerialPort1.Close()
+                SerialPort1.Parity = Parity.None
+                SerialPort1.DataBits = 8
+                SerialPort1.StopBits = StopBits.One
+                SerialPort1.Open()
+            Catch ex As Exception
+                ' A port that can't be opened (none picked, busy or gone) resets the state as a
+                ' failed probe does, so Connect can be pressed again.
+                port_open = 0
+                btnConnect.Enabled = True
+                MessageBox.Show(cmbPort.Text & ": " & ex.Message)
+                Exit Sub
+            End Try
         End If
         If send_try = 1 Then
             cmbBaud.Text = "9600"
@@ -1057,7 +1066,7 @@ Public Class Form1
         SerialPort1.Write(BTOS, 21, 1)
         ' From here on, Read and Get Level use the new rate.
         baud_rate = new_baud_rate
-        old_baud = new_baud_rate
+        old_baud = cmbBaud.Text
     End Sub
 
     ''' <summary>
@@ -1065,7 +1074,9 @@ Public Class Form1
     ''' </summary>
     Private Sub Run_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Run.Click
         command = 14
-        SerialPort1.BaudRate = cmbBaud.Text
+        ' The sensor listens at the rate of baud_rate (code 30 to 70), not at an unwritten edit of
+        ' cmbBaud.
+        SerialPort1.BaudRate = {9600, 19200, 38400, 57600, 115200}(baud_rate \ 10 - 3)
         BTOS(1) = &HFE
         BTOS(2) = &HFA
         BTOS(3) = &HFC
@@ -1156,11 +1167,12 @@ Public Class Form1
 
     ''' <summary>
     ''' Switching units converts all four distances. Going to mm multiplies by 10. Going to cm
-    ''' divides by 10 and formats with no decimals, so 6000 mm becomes 600 cm.
+    ''' divides by 10 and formats with no decimals, so 6000 mm becomes 600 cm. An Empty that is not
+    ''' a whole number leaves the units as they were.
     ''' </summary>
     Private Sub Resolution_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles RES.Validating
         Dim result As Integer
-        If Integer.TryParse(SLAVE_ADDR.Text, result) = False Then
+        If Integer.TryParse(EMPTY.Text, result) = False Then
             Exit Sub
         End If
         If old_res <> RES.Text Then

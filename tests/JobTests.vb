@@ -24,10 +24,15 @@ Public Class JobTests
 
     <Test>
     Public Sub ConnectFindsTheSensor()
+        ' The port box starts at COM1, which this machine has not: Connect says so and can be
+        ' pressed again.
+        Click("btnConnect")
+        Assert.That(messages.Single(), Does.StartWith("COM1"))
+        Assert.That(Ctl("btnConnect").Enabled, [Is].True)
         Connect("")
         WaitFor(Function() Ctl("Read").Enabled)
         Assert.That(Ctl("cmbPort").Enabled, [Is].False)
-        Assert.That(messages, [Is].Empty)
+        Assert.That(messages.Count, [Is].EqualTo(1))
     End Sub
 
     <Test>

@@ -44,13 +44,14 @@ Public Class SetupRuleTests
         Assert.That(messages.Last(), Does.Contain("less than 6000 mm"))
     End Sub
 
-    <Test>
-    Public Sub EmptyOfTheUrf95SetsFullWithinItsRange()
-        ConnectAndRead("107")
+    <TestCase("107", "1000", "950")>
+    <TestCase("108", "1200", "1150")>
+    Public Sub EmptyOfTheUrf95AndUrf97SetsFullWithinItsRange(ByVal modelCode As String, ByVal maxEmpty As String, ByVal maxFull As String)
+        ConnectAndRead(modelCode)
         Enter("EMPTY", "800")
         Assert.That(Texts("EMPTY", "FULL"), [Is].EqualTo({"800", "750"}))
         Enter("EMPTY", "30")
-        Assert.That(Texts("EMPTY", "FULL"), [Is].EqualTo({"1000", "950"}))
+        Assert.That(Texts("EMPTY", "FULL"), [Is].EqualTo({maxEmpty, maxFull}))
         Assert.That(messages.Single(), Does.Contain("error"))
     End Sub
 
