@@ -254,8 +254,7 @@ Public Class Form1
         ' The text may come from a caller off the form's thread, so the call is run again on the
         ' UI thread before any control or field is touched.
         If Me.rtbReceived.InvokeRequired Then
-            Dim x As New SetTextCallback(AddressOf ReceivedText)
-            Me.Invoke(x, New Object() {(text)})
+            Me.Invoke(New SetTextCallback(AddressOf ReceivedText), text)
         Else
             range = range & text
             ' Timer1 is stopped only in the retry branch below, and that branch needs command 12.
@@ -734,25 +733,25 @@ Public Class Form1
             empty_msb = Val(d)
             d = Mid(range, 25, 3)
             empty_lsb = Val(d)
-            EMPTY.Text = CInt(empty_msb * 256) + empty_lsb
+            EMPTY.Text = empty_msb * 256 + empty_lsb
 
             d = Mid(range, 28, 3)
             full_msb = Val(d)
             d = Mid(range, 31, 3)
             full_lsb = Val(d)
-            FULL.Text = CInt(full_msb * 256) + full_lsb
+            FULL.Text = full_msb * 256 + full_lsb
 
             d = Mid(range, 34, 3)
             lo_do_msb = Val(d)
             d = Mid(range, 37, 3)
             lo_do_lsb = Val(d)
-            LO_DO.Text = CInt(lo_do_msb * 256) + lo_do_lsb
+            LO_DO.Text = lo_do_msb * 256 + lo_do_lsb
 
             d = Mid(range, 40, 3)
             hi_do_msb = Val(d)
             d = Mid(range, 43, 3)
             hi_do_lsb = Val(d)
-            HI_DO.Text = CInt(hi_do_msb * 256) + hi_do_lsb
+            HI_DO.Text = hi_do_msb * 256 + hi_do_lsb
 
             d = Mid(range, 46, 3)
             If d = "  8" Then
@@ -834,8 +833,8 @@ Public Class Form1
                 Label20.Text = "E=" & EMPTY.Text & " mm"
             End If
 
-            Label19.Location = New Size(138, Val(block_d))
-            RectangleShape2.Location = New Size(83, Val(block_d))
+            Label19.Location = New Point(138, Val(block_d))
+            RectangleShape2.Location = New Point(83, Val(block_d))
 
             ' block_d is now the pixel height of Full. The fill is level * block_d / FULL pixels,
             ' and the percentage is fill * 100 / block_d, which equals level / FULL. A level of
