@@ -6,7 +6,7 @@ Public Class Form1
     ''' <summary>
     ''' Reply text collected for the pending command. Its length decides when a reply is complete.
     ''' </summary>
-    Dim range As String
+    Dim reply As String
     ''' <summary>
     ''' Sensor baud code (30, 40, 50, 60 or 70 for 9600 to 115200) that the port currently uses.
     ''' </summary>
@@ -153,7 +153,7 @@ Public Class Form1
             baud_rate = 30
             SerialPort1.BaudRate = 9600
             ' Cleared so that the 6-character test in ReceivedText counts only this try's reply.
-            range = ""
+            reply = ""
             ' Every frame starts with FE FA FC followed by a command byte. C is the probe,
             ' matching command = 12.
             BTOS(1) = &HFE
@@ -171,7 +171,7 @@ Public Class Form1
             cmbBaud.Text = "19200"
             baud_rate = 40
             SerialPort1.BaudRate = 19200
-            range = ""
+            reply = ""
             BTOS(1) = &HFE
             BTOS(2) = &HFA
             BTOS(3) = &HFC
@@ -185,7 +185,7 @@ Public Class Form1
             cmbBaud.Text = "38400"
             baud_rate = 50
             SerialPort1.BaudRate = 38400
-            range = ""
+            reply = ""
             BTOS(1) = &HFE
             BTOS(2) = &HFA
             BTOS(3) = &HFC
@@ -199,7 +199,7 @@ Public Class Form1
             cmbBaud.Text = "57600"
             baud_rate = 60
             SerialPort1.BaudRate = 57600
-            range = ""
+            reply = ""
             BTOS(1) = &HFE
             BTOS(2) = &HFA
             BTOS(3) = &HFC
@@ -213,7 +213,7 @@ Public Class Form1
             cmbBaud.Text = "115200"
             baud_rate = 70
             SerialPort1.BaudRate = 115200
-            range = ""
+            reply = ""
             BTOS(1) = &HFE
             BTOS(2) = &HFA
             BTOS(3) = &HFC
@@ -245,7 +245,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Collects reply text in range and dispatches on its exact length for the pending command: 6
+    ''' Adds the text to reply and dispatches on reply's exact length for the pending command: 6
     ''' characters for the probe (12), 51 for a setup read (58) and 12 for a distance reading (63).
     ''' A reply that arrives in pieces is completed by later calls. One that overshoots the expected
     ''' length never matches.
@@ -256,20 +256,20 @@ Public Class Form1
         If Me.rtbReceived.InvokeRequired Then
             Me.Invoke(New SetTextCallback(AddressOf ReceivedText), text)
         Else
-            range = range & text
+            reply = reply & text
             ' Timer1 is stopped only in the retry branch below, and that branch needs command 12.
             ' After a successful probe the timer keeps ticking, and its ticks are what feed the
-            ' Read and Get Level replies into range.
+            ' Read and Get Level replies into reply.
             If command = 12 Then
                 Timer1.Enabled = True
             End If
-            Dim len1 As Integer = Len(range)
-            If len1 = 6 And command = 12 Then
+            Dim reply_length As Integer = Len(reply)
+            If reply_length = 6 And command = 12 Then
 
                 command_check(rtbReceived.Text)
-            ElseIf len1 = 51 And command = 58 Then
+            ElseIf reply_length = 51 And command = 58 Then
                 command_check(rtbReceived.Text)
-            ElseIf len1 = 12 And command = 63 Then
+            ElseIf reply_length = 12 And command = 63 Then
                 command_check(rtbReceived.Text)
             ElseIf (time_left = 10 And command = 12) Then
                 time_left = 0
@@ -346,7 +346,7 @@ Public Class Form1
             ' Write is enabled only after a read, so what it sends starts from the sensor's
             ' current setup.
             Write.Enabled = True
-            d = Mid(range, 1, 3)
+            d = Mid(reply, 1, 3)
             ' The comparisons include the padding, so " 30" matches but "30" would not.
             If d = " 30" Then
                 cmbBaud.Text = "9600"
@@ -364,10 +364,10 @@ Public Class Form1
                 cmbBaud.Text = "115200"
                 baud_rate = 70
             End If
-            d = Mid(range, 4, 3)
+            d = Mid(reply, 4, 3)
             SLAVE_ADDR.Text = Val(d)
 
-            d = Mid(range, 7, 3)
+            d = Mid(reply, 7, 3)
             If d = "  0" Then
                 OGR.Text = "High"
             ElseIf d = "  1" Then
@@ -376,18 +376,18 @@ Public Class Form1
                 OGR.Text = "Low"
             End If
 
-            d = Mid(range, 10, 3)
+            d = Mid(reply, 10, 3)
             MM.Text = Val(d)
-            d = Mid(range, 13, 3)
+            d = Mid(reply, 13, 3)
 
             DD.Text = Val(d)
-            d = Mid(range, 16, 3)
+            d = Mid(reply, 16, 3)
 
             YY.Text = Val(d)
 
             ' An unknown model code leaves the model box as it was, and the layout below then
             ' follows that earlier selection.
-            d = Mid(range, 19, 3)
+            d = Mid(reply, 19, 3)
             If d = " 80" Then
                 model.Text = "UCL-87"
             ElseIf d = " 81" Then
@@ -729,31 +729,31 @@ Public Class Form1
             End If
             ' Two-byte values are msb * 256 + lsb, so msb 2 and lsb 88 give 600. Multiplying by
             ' the Integer 256 widens the Byte before it can overflow.
-            d = Mid(range, 22, 3)
+            d = Mid(reply, 22, 3)
             empty_msb = Val(d)
-            d = Mid(range, 25, 3)
+            d = Mid(reply, 25, 3)
             empty_lsb = Val(d)
             EMPTY.Text = empty_msb * 256 + empty_lsb
 
-            d = Mid(range, 28, 3)
+            d = Mid(reply, 28, 3)
             full_msb = Val(d)
-            d = Mid(range, 31, 3)
+            d = Mid(reply, 31, 3)
             full_lsb = Val(d)
             FULL.Text = full_msb * 256 + full_lsb
 
-            d = Mid(range, 34, 3)
+            d = Mid(reply, 34, 3)
             lo_do_msb = Val(d)
-            d = Mid(range, 37, 3)
+            d = Mid(reply, 37, 3)
             lo_do_lsb = Val(d)
             LO_DO.Text = lo_do_msb * 256 + lo_do_lsb
 
-            d = Mid(range, 40, 3)
+            d = Mid(reply, 40, 3)
             hi_do_msb = Val(d)
-            d = Mid(range, 43, 3)
+            d = Mid(reply, 43, 3)
             hi_do_lsb = Val(d)
             HI_DO.Text = hi_do_msb * 256 + hi_do_lsb
 
-            d = Mid(range, 46, 3)
+            d = Mid(reply, 46, 3)
             If d = "  8" Then
                 OMB.Text = "Wide"
             ElseIf d = "  6" Then
@@ -762,7 +762,7 @@ Public Class Form1
                 OMB.Text = "Narrow"
             End If
 
-            d = Mid(range, 49, 3)
+            d = Mid(reply, 49, 3)
             If d = " 10" Then
                 RES.Text = "cm"
                 R1.Text = "cm"
@@ -798,7 +798,7 @@ Public Class Form1
         If command = 63 Then
 
             command = 0
-            d = Mid(range, 2, 5)
+            d = Mid(reply, 2, 5)
             rtbReceived.Text = Val(d)
             ' The distance is capped at Empty, and the level (Empty minus distance) is capped at
             ' Full, so the gauge stays inside its bar.
@@ -862,7 +862,7 @@ Public Class Form1
                 Analog.Text = Format(NUMD, "##.##")
             End If
 
-            d = Mid(range, 9, 3)
+            d = Mid(reply, 9, 3)
             Santigrad.Text = Val(d)
 
         End If
@@ -875,7 +875,7 @@ Public Class Form1
     ''' because the sensor still listens at the rate last probed or written.
     ''' </summary>
     Private Sub Read_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Read.Click
-        range = ""
+        reply = ""
         command = 58
         If baud_rate = 30 Then
             cmbBaud.Text = "9600"
@@ -907,7 +907,7 @@ Public Class Form1
     ''' fields of the setup reply parsed in command_check.
     ''' </summary>
     Private Sub Write_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write.Click
-        range = ""
+        reply = ""
         ' command stays 58, so a 51-character answer to this frame is parsed as a setup read.
         command = 58
         If cmbBaud.Text = "9600" Then
@@ -1094,7 +1094,7 @@ Public Class Form1
     ''' command_check.
     ''' </summary>
     Private Sub Get_Distance_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Get_Distance.Click
-        range = ""
+        reply = ""
         command = 63
 
         SerialPort1.BaudRate = cmbBaud.Text
