@@ -987,7 +987,7 @@ Public Class Form1
 
         hi_do_msb = Val(HI_DO.Text) \ 256
         hi_do_lsb = Val(HI_DO.Text) Mod 256
-        HI_DO.Text = HI_DO.Text
+        old_hi_do = HI_DO.Text
 
         If OMB.Text = "Wide" Then
             OMB_val = 8
@@ -1427,7 +1427,7 @@ Public Class Form1
                     FULL.Text = EMPTY.Text - 500
                 End If
             End If
-        ElseIf model.Text = "URF-97" And result > EMPTY.Text - 50 Then
+        ElseIf model.Text = "URF-97" Then
             If result > EMPTY.Text - 50 Then
                 MessageBox.Show("        (Full + Block Distance) should be less than Empty!")
                 FULL.Text = EMPTY.Text - 50
